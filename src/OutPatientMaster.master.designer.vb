@@ -25,7 +25,7 @@ Partial Public Class OP_OutPatientHomeMaster
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents alert1 As Global.ASP.uicomponents_alerts_ascx
+    Protected WithEvents alert1 As Global.UIComponents_Alerts
 
     '''<summary>
     '''lblUserName control.
@@ -358,7 +358,7 @@ Partial Public Class OP_OutPatientHomeMaster
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents ToolBar1 As Global.ASP.uicomponents_toolbar_ascx
+    Protected WithEvents ToolBar1 As Global.UIComponents_ToolBar
 
     '''<summary>
     '''DoctorContentPlaceHolder control.
@@ -468,9 +468,9 @@ Partial Public Class OP_OutPatientHomeMaster
     '''<remarks>
     '''Auto-generated property.
     '''</remarks>
-    Protected ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
+    Protected ReadOnly Property ApplicationInstance() As Global.Global_asax
         Get
-            Return CType(Me.Context.ApplicationInstance, Global.ASP.global_asax)
+            Return CType(Me.Context.ApplicationInstance, Global.Global_asax)
         End Get
     End Property
 End Class

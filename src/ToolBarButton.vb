@@ -1,0 +1,7 @@
+<Serializable>
+Public Class ToolBarButton
+    Public Property ButtonCaption As String
+    Public Property ButtonUrl As String
+    Public Property ButtonId As String
+    Public Property ButtonTooltip As String
+End Class

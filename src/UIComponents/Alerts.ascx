@@ -1,0 +1,1 @@
+<%@ Control Language="C#" AutoEventWireup="false" CodeBehind="Alerts.ascx.vb" Inherits="UIComponents_Alerts" %>
