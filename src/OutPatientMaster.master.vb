@@ -339,6 +339,7 @@ Partial Class OP_OutPatientHomeMaster
         liCR.Visible = False
         PB.Visible = False
         liPR.Visible = False
+        liAppList.Visible = False
         Try
             dtResult = ObjMenuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "OP", "S", "")
             If dtResult.Rows.Count > 0 Then
