@@ -47,7 +47,7 @@ Public Class MasterPageTests
         Assert.Matches("hidpackbook"".*value=""Y""[\s\S]*value=""OU1""[\s\S]*value=""D2""[\s\S]*value=""anna lee""", page)
         Assert.Matches("id=""hdnDocCode"" type=""hidden"" value=""D1""", page)
         Assert.Matches("data-docode='D2'.*Dr. Anna Lee.*data-docode='D1'.*Dr. John Smith", page)
-        Assert.DoesNotContain("D3", page)
+        Assert.DoesNotContain("Otto Other", page)
     End Sub
 
     <Fact>
