@@ -30,6 +30,7 @@ Partial Class OP_OutPatientHomeMaster
             hdnIpPageFirstTimeLoad.Value = True
             hdnDocSelClicked.Value = ""
             hdnDocSelAll.Value = False
+            hdnNurseSelAll.Value = False
             ObjDocSet = ObjSettingsBLL.GetDoctorSettings(Session("DoCode"))
             If Not IsNothing(ObjDocSet) Then
                 hdnNurseSelAll.Value = ObjDocSet.NsListSelect
@@ -39,7 +40,6 @@ Partial Class OP_OutPatientHomeMaster
             If hdnDocCode.Value.Trim.Length = 0 Then
                 hdnDocCode.Value = Session("DoCode")
             End If
-            hdnNurseSelAll.Value = False
             hdnOPIP.Value = "IP"
 
             FillHospitalInfo()
@@ -201,7 +201,7 @@ Partial Class OP_OutPatientHomeMaster
 
                         Dim nur As String
                         nur = hdnDocCodeTemp.Value
-                        If hdnOPIP.Value = "Ip" And hdnIpPageFirstTimeLoad.Value Then
+                        If hdnOPIP.Value = "IP" And hdnIpPageFirstTimeLoad.Value Then
                             liclass = " class='Active' "
                             chkselect = " checked='checked' "
                         Else
@@ -212,9 +212,9 @@ Partial Class OP_OutPatientHomeMaster
                     End If
 
                     docselect = docselect _
-                              & "<li data-docode='" & row("DO_CODE") & "' data-docname='" & StrConv(Trim(row("DOC_NAME")), VbStrConv.ProperCase) & "'>" _
+                              & "<li data-docode='" & HttpUtility.HtmlEncode(row("DO_CODE")) & "' data-docname='" & HttpUtility.HtmlEncode(StrConv(Trim(row("DOC_NAME")), VbStrConv.ProperCase)) & "'>" _
                               & "<a href='#' " & liclass & " >" _
-                              & "Dr. " & StrConv(Trim(row("DOC_NAME")), VbStrConv.ProperCase) & "</a>" _
+                              & "Dr. " & HttpUtility.HtmlEncode(StrConv(Trim(row("DOC_NAME")), VbStrConv.ProperCase)) & "</a>" _
                               & "<input type='checkbox' runat='server' " & chkselect & " " & liclass & " style='float: right;margin-right: 19px;top: 3px;border-style: none;display:none'/>" _
                               & "</li>"
                 Next
@@ -304,6 +304,7 @@ Partial Class OP_OutPatientHomeMaster
             Next
             If intPrevGroupId > 0 Then
                 strBuilder.AppendLine("</article>")
+                strBuilder.AppendLine("</div>")
             End If
             If dtResult.Rows.Count > 0 Then
                 menuContainer.InnerHtml = strBuilder.ToString

@@ -38,6 +38,7 @@ Public Class MasterPageTests
 
     <Fact>
     Public Sub PageShowsHospitalOutletDropDownPackageSettingsAndDoctors()
+        site.Insert("Doctor", "D4", "mary o'neil", "H1")
         browser.SignIn("H1", "U1", "D1")
         Dim page = browser.Page
         Assert.Contains(">City Hospital</span>", page)
@@ -46,7 +47,8 @@ Public Class MasterPageTests
         Assert.Contains("<option selected=""selected"" value=""H1"">North Wing</option>", page)
         Assert.Matches("hidpackbook"".*value=""Y""[\s\S]*value=""OU1""[\s\S]*value=""D2""[\s\S]*value=""anna lee""", page)
         Assert.Matches("id=""hdnDocCode"" type=""hidden"" value=""D1""", page)
-        Assert.Matches("data-docode='D2'.*Dr. Anna Lee.*data-docode='D1'.*Dr. John Smith", page)
+        Assert.Matches("data-docode='D2'.*Dr. Anna Lee.*data-docode='D1'.*Dr. John Smith.*data-docname='Mary O&#39;neil'>.*Dr. Mary O&#39;neil<", page)
+        Assert.Equal(3, Regex.Matches(page, "<a href='#'  class='Active'").Count)
         Assert.DoesNotContain("Otto Other", page)
     End Sub
 
