@@ -62,7 +62,7 @@ Partial Class OP_OutPatientHomeMaster
 
         Dim ObjSettingsBLL As New Cylaza.Mediware.CAS.Domain.SettingsBLL
 
-        Dim account As New DataTable
+        Dim dtDoctors As New DataTable
         Try
             ObjHosBLLDto = ObjHosBLL.Retrieve(objsearch)(0)
             alert1.PingInterval = ObjHosBLLDto.UserLoginValidityIntervel
@@ -152,7 +152,7 @@ Partial Class OP_OutPatientHomeMaster
             Dim docselect As String = ""
             Dim liclass As String = ""
             Dim chkselect As String = ""
-            account = Objreg.GetDoctorsForConsulting(Session("hoCode"), "", "", "")
+            dtDoctors = Objreg.GetDoctorsForConsulting(Session("hoCode"), "", "", "")
             If (hdnDocCodeTemp.Value <> "") Then
                 Dim multDocCode() As String = hdnDocCodeTemp.Value.Split(",")
                 If multDocCode.Length > 1 Then
@@ -170,7 +170,7 @@ Partial Class OP_OutPatientHomeMaster
 
 
             End If
-            If account.Rows.Count > 0 Then
+            If dtDoctors.Rows.Count > 0 Then
                 docselect = "<div style='background-color: rgb(100, 93, 93);'><span id='SpanDoc' class='DocSelTitle' style='width:90%; margin:0; cursor:pointer'>" _
                                   & "<input type='text' runat='server' autocomplete='off' id='txtdocsearch' placeholder='Search Doctor'/>" _
                                   & "<img id='btnDocChkDrAll' class='NewButton' style='width: 10px;height: 10px;float: right;margin-top: 1px;margin-right: 10%;display:none' " _
@@ -185,7 +185,7 @@ Partial Class OP_OutPatientHomeMaster
                 docselect = docselect & "</span> <img id='imgDocClose' src='../Img/whiteclose.png' title='Close' class='BoxClose'>"
                 docselect = docselect & "<input type='checkbox' style='vertical-align: middle;margin-left: 5px;' id='chkmultisel'/><label style='color:#FFF' for='chkmultisel'>Select Multiple Doctor</label> </div><ul>"
 
-                For Each row As DataRow In account.[Select]("", "DOC_NAME")
+                For Each row As DataRow In dtDoctors.[Select]("", "DOC_NAME")
                     Dim DocCodeTempArray() As String = hdnDocCodeTemp.Value.Split(",")
                     If hdnDocCodeTemp.Value <> "" Then
                         chkselect = ""
@@ -241,9 +241,9 @@ Partial Class OP_OutPatientHomeMaster
         End Try
     End Sub
     Private Sub LoadHospital(Hocode As String)
-        Dim ObjFeedbackBLL As New Cylaza.Mediware.CAS.Domain.OPAdvanceBLL
+        Dim ObjOPAdvanceBLL As New Cylaza.Mediware.CAS.Domain.OPAdvanceBLL
         Dim DtHospital As New DataTable
-        DtHospital = ObjFeedbackBLL.GetHospital(Hocode)
+        DtHospital = ObjOPAdvanceBLL.GetHospital(Hocode)
         DdlHospital.DataSource = DtHospital
         DdlHospital.DataTextField = "MHC_DESC"
         DdlHospital.DataValueField = "MH_CODE"
