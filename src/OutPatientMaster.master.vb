@@ -9,7 +9,6 @@ Partial Class OP_OutPatientHomeMaster
         Dim objGenFun As New GenFunction
         Dim ObjSettingsBLL As New Cylaza.Mediware.CAS.Domain.SettingsBLL
         Dim ObjDocSet As New Cylaza.Mediware.CAS.Core.DoctorSettingsDto
-        Dim ObjHosSet As New Cylaza.Mediware.CAS.Core.HospitalSettingsDto
         objGenFun.CheckSession()
         hdnType.Value = "I"
         If Not IsPostBack Then
@@ -55,12 +54,8 @@ Partial Class OP_OutPatientHomeMaster
         Dim ObjHosBLLDto As New Cylaza.Mediware.CAS.Core.HospitalDto
 
         Dim ObjMulHos As New Cylaza.Mediware.CAS.Domain.MultiHospitalBLL
-        Dim ObjSpeBLl As New Cylaza.Mediware.CAS.Domain.SpecialityBLL
-        Dim ObjSpeDto As New Cylaza.Mediware.CAS.Core.SpecialityDto
         Dim objsearch As New Cylaza.Mediware.CAS.Core.Criteria
         Dim Objreg As New Cylaza.Mediware.CAS.Domain.RegistrationBLL
-
-        Dim ObjSettingsBLL As New Cylaza.Mediware.CAS.Domain.SettingsBLL
 
         Dim dtDoctors As New DataTable
         Try
@@ -199,8 +194,6 @@ Partial Class OP_OutPatientHomeMaster
                         Next
                     Else
 
-                        Dim nur As String
-                        nur = hdnDocCodeTemp.Value
                         If hdnOPIP.Value = "IP" And hdnIpPageFirstTimeLoad.Value Then
                             liclass = " class='Active' "
                             chkselect = " checked='checked' "
@@ -258,7 +251,7 @@ Partial Class OP_OutPatientHomeMaster
         Dim dtResult As New DataTable
         Dim strBuilder As New StringBuilder
         Dim toolbarList As List(Of ToolBarButton) = New List(Of ToolBarButton)
-        Dim intPrevGroupId As Integer, intGrpLen As Integer
+        Dim intPrevGroupId As Integer
         Dim strMenuUrl As String = ""
         Try
             dtResult = ObjMenuBLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "OP", "E", "")

@@ -16,10 +16,4 @@ Namespace Cylaza.Mediware.CAS.Core
     Public Class DoctorSettingsDto
         Public Property NsListSelect As Boolean
     End Class
-
-    Public Class HospitalSettingsDto
-    End Class
-
-    Public Class SpecialityDto
-    End Class
 End Namespace

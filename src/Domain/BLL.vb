@@ -55,7 +55,4 @@ Namespace Cylaza.Mediware.CAS.Domain
                          "AND m.Module = @p2 AND m.MenuType = @p3 ORDER BY m.MenuGroupId, m.MenuId", hoCode, userCode, [module], menuType)
         End Function
     End Class
-
-    Public Class SpecialityBLL
-    End Class
 End Namespace
