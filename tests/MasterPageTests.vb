@@ -1,4 +1,4 @@
-''' <summary>The outpatient master's jobs (shared/DESIGN.md), each through a signed-in session on rows inserted here.</summary>
+''' <summary>What the outpatient master does, each through a signed-in session on rows inserted here.</summary>
 Public Class MasterPageTests
     Implements IClassFixture(Of Site)
 
